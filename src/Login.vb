@@ -27,7 +27,7 @@ Public Class Login
 
     Private Sub Login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
-        Me.BackgroundImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath + "\image\back2.png")
+        Me.BackgroundImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath + "/image/back2.png")
         Dim serverip_conn As String = My.Application.Info.DirectoryPath + "\server.dat"
         FileOpen(1, serverip_conn, OpenMode.Input)
         Dim usernameindi As String
@@ -74,7 +74,7 @@ Public Class Login
 
         Dim unicodechar_iii As String = System.Text.Encoding.GetEncoding(936).GetString(bytelist_obj.ToArray())
 
-        Dim dotcount_iii() As String = unicodechar_iii.Split(CStr(0))
+        Dim dotcount_iii() As String = unicodechar_iii.Split(Chr(0))
 
         If Val(dotcount_iii(2)) <> 1 Then
 
@@ -119,7 +119,7 @@ Public Class Login
         Dim autologstr As String = chautologn.CheckState
         Dim noautologstr As String = chremberit.CheckState
 
-        Dim unicodechar As String = namestr & CStr(0) & pwdstr & CStr(0) & noautologstr & CStr(0) & autologstr
+        Dim unicodechar As String = namestr & Chr(0) & pwdstr & Chr(0) & noautologstr & Chr(0) & autologstr
 
         Dim intoutstr() As Byte = System.Text.Encoding.GetEncoding(936).GetBytes(unicodechar)
         Dim bytelist As New List(Of Byte)

@@ -522,7 +522,7 @@ Public Class VIKImain
         Else
             Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
             ' Image.FromFile keeps the file open while the image is in use.
-            Me.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "\background\" + fileback.Items(Index))
+            Me.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "/background/" + fileback.Items(Index))
             Index = Index + 1
         End If
 
@@ -534,7 +534,7 @@ Public Class VIKImain
             Index = 0
         Else
             main.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-            main.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "\mainskin\" + fileback.Items(Index))
+            main.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "/mainskin/" + fileback.Items(Index))
             Index = Index + 1
         End If
     End Sub

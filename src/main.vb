@@ -506,7 +506,7 @@ Public Class main
     ''' throws here. Image.FromFile keeps the file open while the image is in use.
     ''' </summary>
     Private Sub main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath & "\image\blackboard.png")
+        Me.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath & "/image/blackboard.png")
         If userinfor.mgrade = 1 Then
             Panel1.Visible = False
             ' Paneltry is moved to where Panel1 sits, replacing it for grade 1.
