@@ -20,22 +20,24 @@ Public Module Program
 
     ''' <summary>Runs the test on the forms' thread, from a fresh start: the login window alone, as the program starts.</summary>
     Public Sub OnUi(ByVal body As Action)
-        If uiThread Is Nothing Then
-            Console.SetOut(voice)
-            uiThread = New Thread(Sub()
-                                      For Each job In jobs.GetConsumingEnumerable()
-                                          job()
-                                      Next
-                                  End Sub) With {.IsBackground = True}
-            uiThread.SetApartmentState(ApartmentState.STA)
-            uiThread.Start()
-        End If
+        SyncLock jobs
+            If uiThread Is Nothing Then
+                Console.SetOut(voice)
+                uiThread = New Thread(Sub()
+                                          For Each job In jobs.GetConsumingEnumerable()
+                                              job()
+                                          Next
+                                      End Sub) With {.IsBackground = True}
+                uiThread.SetApartmentState(ApartmentState.STA)
+                uiThread.Start()
+            End If
+        End SyncLock
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim
             jobs.Add(Sub()
                          Try
                              Forms.main = Nothing : Forms.information = Nothing : Forms.VIKImain = Nothing : Forms.Login = Nothing
-                             nettest.window = 0 : nettest.statetype = 0
+                             nettest.window = 0 : nettest.statetype = 0 : nettest.booksname = Nothing
                              voice.GetStringBuilder.Clear()
                              Forms.Login.Show()
                              body()
@@ -104,6 +106,32 @@ Public Module Program
         Forms.Login.PasswordTextBox.Text = password
         Forms.Login.OK.PerformClick()
     End Sub
+
+    ''' <summary>Logs in and opens the lesson window by voice; the body runs while it is open.</summary>
+    Public Sub Learn(ByVal card As String, ByVal password As String, ByVal body As Action)
+        LogIn(card, password)
+        Assert.Equal("", Answer(Sub() Say("viki let's begin"), Sub(form) body()))
+    End Sub
+
+    ''' <summary>A click on an item of a list view.</summary>
+    Public Sub Choose(ByVal list As ListView, ByVal text As String)
+        Dim item As ListViewItem = list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = text)
+        item.Focused = True
+        item.Selected = True
+    End Sub
+
+    ''' <summary>A mouse click on a control that has no PerformClick; on a link it follows the link too.</summary>
+    Public Sub ClickOn(ByVal target As Control)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        target.GetType.GetMethod("OnClick", flags).Invoke(target, {EventArgs.Empty})
+        Dim link = TryCast(target, LinkLabel)
+        If link IsNot Nothing Then link.GetType.GetMethod("OnLinkClicked", flags).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
+    ''' <summary>The colour of a picture, which is one colour throughout.</summary>
+    Public Function Tint(ByVal picture As Image) As Color
+        Return New Bitmap(picture).GetPixel(5, 5)
+    End Function
 
     ''' <summary>One utterance on the stand-in microphone.</summary>
     Public Sub Say(ByVal utterance As String)
