@@ -171,8 +171,8 @@ Public Class main
         VIKImain.swfmenu.Visible = True
         If VIKImain.swfmenu.Visible Then
             VIKImain.mainmenu()
-            Me.Dispose()
             Me.Close()
+            Me.Dispose()
         End If
     End Sub
 

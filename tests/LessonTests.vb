@@ -180,6 +180,7 @@ Public Class LessonTests
                            Assert.True(lessons.IsDisposed)
                        End Sub)
                  Assert.True(Forms.VIKImain.swfmenu.Visible)
+                 Assert.True(Forms.VIKImain.Enabled)
                  Assert.Equal(0, nettest.window)
                  Assert.Contains("VIKI: bye bye", Spoken())
              End Sub)
