@@ -32,23 +32,6 @@ Namespace Global.AxShockwaveFlashObjects
             Text = "Flash: " & IO.Path.GetFileName(url.Replace("\", "/"))
         End Sub
 
-        Private backdrop As Image
-
-        ''' <summary>The movie plays over the window's background picture, drawn from a copy: Mono draws no picture loaded by Image.FromFile here.</summary>
-        Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
-            If backdrop Is Nothing Then
-                MyBase.OnPaintBackground(e)
-            Else
-                e.Graphics.DrawImage(backdrop, ClientRectangle)
-            End If
-        End Sub
-
-        Protected Overrides Sub OnParentBackgroundImageChanged(ByVal e As EventArgs)
-            MyBase.OnParentBackgroundImageChanged(e)
-            backdrop = If(Parent.BackgroundImage Is Nothing, Nothing, New Bitmap(Parent.BackgroundImage))
-            Invalidate()
-        End Sub
-
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
             MyBase.OnClick(e)
             RaiseEvent FSCommand(Me, New _IShockwaveFlashEvents_FSCommandEvent("start", "1"))
