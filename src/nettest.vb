@@ -29,8 +29,14 @@ Public Module nettest
         Public mexperience As Integer
     End Class
 
-    Public Declare Function ReleaseCapture Lib "user32" () As Boolean
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+    ''' <summary>user32's ReleaseCapture and SendMessage, handed on to the stand-in in stubs/user32.</summary>
+    Public Function ReleaseCapture() As Boolean
+        Return user32.ReleaseCapture()
+    End Function
+
+    Public Function SendMessage(ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Return user32.SendMessage(hwnd, wMsg, wParam, lParam)
+    End Function
 
     ''' <summary>The MD5 of the text in 32 lowercase hex digits, as cards.cardpass holds passwords.</summary>
     Public Function getMD5Hash(ByVal text As String) As String

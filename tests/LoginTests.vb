@@ -136,6 +136,15 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub PressOnTheBackgroundKeepsTheLoginWindow()
+        OnUi(Sub()
+                 Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                 Forms.Login.GetType.GetMethod("OnMouseDown", flags).Invoke(Forms.Login, {New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0)})
+                 Assert.True(Forms.Login.Visible)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ExitClosesTheLoginWindow()
         OnUi(Sub()
                  Dim login As Login = Forms.Login
