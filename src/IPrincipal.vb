@@ -33,7 +33,7 @@ Public Class IPrincipal
         Dim passwords As String
         usernames = Trim(My.Forms.Login.UsernameTextBox.Text)
         passwords = nettest.getMD5Hash(Trim(My.Forms.Login.PasswordTextBox.Text))
-        If usernames = "" Or passwords = "" Then
+        If usernames = "" Or Trim(My.Forms.Login.PasswordTextBox.Text) = "" Then
             MsgBox("请输入卡号和密码", vbInformation, "viki")
             My.Forms.Login.Panel1.Visible = True : My.Forms.Login.Panel2.Visible = False
 
@@ -97,8 +97,12 @@ Public Class IPrincipal
                 Dim SQLcmd As New OleDbCommand("update cards set logntimes=" & CStr(nettest.userinfor.logntimes + 1) & " where cardID=?", MyConn)
                 SQLcmd.Parameters.AddWithValue("@cardID", If(nettest.userinfor.mcardID, ""))
 
-                SQLcmd.ExecuteNonQuery()
-                MyConn.Close()
+                Try
+                    SQLcmd.ExecuteNonQuery()
+                Finally
+                    MyConn.Close()
+                    SQLcmd.Dispose()
+                End Try
 
             Else
                 My.Forms.Login.Text = "请检查卡号或密码是否输入正确"

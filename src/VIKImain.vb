@@ -10,11 +10,13 @@ Public Class VIKImain
     Dim grammar2 As ISpeechRecoGrammar
     Public RecoResult As ISpeechRecoResult
     Dim Index As Short
+    Dim skinIndex As Short
     Private Sub VIKImain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' More than one process with this name means another copy is already running.
         If UBound(System.Diagnostics.Process.GetProcessesByName(Process.GetCurrentProcess().ProcessName)) > 0 Then
             MsgBox("程序已经运行，不能再次装载。", MsgBoxStyle.Exclamation)
             Me.Close()
+            Exit Sub
         End If
 
         Dim token As ISpeechObjectToken
@@ -53,6 +55,7 @@ Public Class VIKImain
 
     Private Sub SREngines_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SREngines.SelectedIndexChanged
         Dim intCount As Integer = 0
+        If RC IsNot Nothing Then RC.State = SpeechRecoContextState.SRCS_Disabled
         RC = Nothing
         Dim Reco As New SpInprocRecognizer
         Dim AudioCat As New SpObjectTokenCategory
@@ -87,6 +90,7 @@ Public Class VIKImain
         Dim intCount As Integer = 0
         ' Marks the welcome level. The course commands in RC_Recognition need statetype 4 or 7.
         statetype = 0
+        If RC IsNot Nothing Then RC.State = SpeechRecoContextState.SRCS_Disabled
         RC = Nothing
         Dim Reco As New SpInprocRecognizer
         Dim AudioCat As New SpObjectTokenCategory
@@ -277,10 +281,9 @@ Public Class VIKImain
         ' Errors from the dialog or from any control jump to 30. The label is also reached on the
         ' normal path, so Err.Number tells the two apart.
         On Error GoTo 30
-        main.colordiag.ShowDialog()
+        If main.colordiag.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim ctls As Control
         ' Only main's direct child controls change; controls inside containers keep their colour.
-        ' Closing the dialog with Cancel still applies its current Color.
         For Each ctls In main.Controls
             ctls.ForeColor = main.colordiag.Color
         Next
@@ -306,6 +309,7 @@ Public Class VIKImain
     ''' </summary>
     Public Sub speechcourse()
         Dim intCount As Integer = 0
+        If RC IsNot Nothing Then RC.State = SpeechRecoContextState.SRCS_Disabled
         RC = Nothing
         Dim Reco As New SpInprocRecognizer
         Dim AudioCat As New SpObjectTokenCategory
@@ -389,6 +393,7 @@ Public Class VIKImain
     End Sub
     Public Sub mydialogs()
         Dim intCount As Integer = 0
+        If RC IsNot Nothing Then RC.State = SpeechRecoContextState.SRCS_Disabled
         RC = Nothing
         Dim Reco As New SpInprocRecognizer
         Dim AudioCat As New SpObjectTokenCategory
@@ -472,6 +477,7 @@ Public Class VIKImain
     End Sub
     Public Sub samplemodel()
         Dim intCount As Integer = 0
+        If RC IsNot Nothing Then RC.State = SpeechRecoContextState.SRCS_Disabled
         RC = Nothing
         Dim Reco As New SpInprocRecognizer
         Dim AudioCat As New SpObjectTokenCategory
@@ -514,29 +520,25 @@ Public Class VIKImain
     Public Sub background() '背景
         ' Setting Path refreshes the list to the *.jpg files there, hidden ones included.
         fileback.Path = My.Application.Info.DirectoryPath + "\background\"
-        ' Index is shared with skin, so each folder resumes at the position the other left. Past
-        ' the last file, this call only resets Index and leaves the image unchanged. With 3 files,
-        ' calls show 0, 1, 2, then nothing, then 0 again.
+        ' Past the last file, Index goes back to 0. With 3 files, calls show 0, 1, 2, then 0 again.
         If Index > fileback.Items.Count - 1 Then
             Index = 0
-        Else
-            Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-            ' Image.FromFile keeps the file open while the image is in use.
-            Me.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "/background/" + fileback.Items(Index))
-            Index = Index + 1
         End If
+        Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        ' Image.FromFile keeps the file open while the image is in use.
+        Me.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "/background/" + fileback.Items(Index))
+        Index = Index + 1
 
     End Sub
     Public Sub skin() '皮肤
         fileback.Path = My.Application.Info.DirectoryPath + "\mainskin\"
-        ' Same wrap as background, using the same Index.
-        If Index > fileback.Items.Count - 1 Then
-            Index = 0
-        Else
-            main.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-            main.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "/mainskin/" + fileback.Items(Index))
-            Index = Index + 1
+        ' Same wrap as background, with its own index.
+        If skinIndex > fileback.Items.Count - 1 Then
+            skinIndex = 0
         End If
+        main.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        main.BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath + "/mainskin/" + fileback.Items(skinIndex))
+        skinIndex = skinIndex + 1
     End Sub
 
 

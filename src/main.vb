@@ -7,10 +7,11 @@ Public Class main
     Private MyspeechDataSet As New DataSet
     Private MycoursesDataSet As New DataSet
     ''' <summary>
-    ''' recordcount and recordno are the size of the current lesson and the cursor into it.
+    ''' recordcount and recordno are the size of the current lesson and the cursor into it; -1 is
+    ''' before the first sentence.
     ''' </summary>
     Dim recordcount As Integer = 0
-    Dim recordno As Integer = 0
+    Dim recordno As Integer = -1
     Private mydialogsdataset As New DataSet
     Public Sub queryconversations()
         On Error Resume Next
@@ -137,6 +138,7 @@ Public Class main
             Exit Sub
         End Try
         recordcount = MycoursesDataSet.Tables(booksname).Rows.Count
+        recordno = -1
         For i = 0 To MycoursesDataSet.Tables(booksname).Rows.Count - 1
             List1.Items.Add(MycoursesDataSet.Tables(booksname).Rows(i).Item("english"))
         Next
@@ -162,8 +164,12 @@ Public Class main
             MyConn.Close()
             Exit Sub
         End Try
-        MyUpCommand.ExecuteNonQuery()
-        MyConn.Close()
+        Try
+            MyUpCommand.ExecuteNonQuery()
+        Finally
+            MyConn.Close()
+            MyUpCommand.Dispose()
+        End Try
         window = 0
         ' Flag 0 makes Speak block, so "bye bye" finishes before the menu is shown and this form
         ' is torn down.
@@ -276,7 +282,7 @@ Public Class main
             Exit Sub
         End Try
         VIKImain.pb2.Value = 0
-        VIKImain.pb2.Maximum = tempdataset.Tables(booksname).Rows.Count - 1
+        VIKImain.pb2.Maximum = Math.Max(0, tempdataset.Tables(booksname).Rows.Count - 1)
         For i = 0 To tempdataset.Tables(booksname).Rows.Count - 1
             listtitle.Items.Add(tempdataset.Tables(booksname).Rows(i).Item("title"))
             VIKImain.pb2.Value = i
@@ -330,14 +336,14 @@ Public Class main
         recordnext()
     End Sub
     ''' <summary>
-    ''' recordno is advanced before it is checked. With recordcount 5, rows 1 to 4 are shown. The
-    ''' next step announces the end and resets to 0 without showing row 0.
+    ''' recordno is advanced before it is checked. With recordcount 5, rows 0 to 4 are shown. The
+    ''' next step announces the end and goes back before row 0.
     ''' </summary>
     Public Sub recordnext()
         recordno = recordno + 1
         If recordno >= recordcount Then
             VIKImain.RC.Voice.Speak("at the end of course", 1)
-            recordno = 0
+            recordno = -1
         Else
             TextBox1.Text = MycoursesDataSet.Tables(booksname).Rows(recordno).Item("english")
             TextBox2.Text = MycoursesDataSet.Tables(booksname).Rows(recordno).Item("chinese")
@@ -349,10 +355,10 @@ Public Class main
     End Sub
     Public Sub recordpre()
         recordno = recordno - 1
-        ' Reaching 0 announces the start and leaves recordno at 0 instead of showing row 0.
-        If recordno <= 0 Then
+        ' Going back before row 0 announces the start, and the next step shows row 0.
+        If recordno < 0 Then
             VIKImain.RC.Voice.Speak("at the begining of course", 1)
-            recordno = 0
+            recordno = -1
         Else
             TextBox1.Text = MycoursesDataSet.Tables(booksname).Rows(recordno).Item("english")
             TextBox2.Text = MycoursesDataSet.Tables(booksname).Rows(recordno).Item("chinese")
@@ -489,6 +495,9 @@ Public Class main
         Listbooks.Items.Clear()
         Listviewbooks.Items.Clear()
         Listcourse.Items.Clear()
+        listtitle.Items.Clear()
+        booksname = ""
+        recordcount = 0
         Panel1.Visible = False
         Panel2.Visible = True
         butconversa.Visible = True
@@ -549,6 +558,9 @@ Public Class main
         Listbooks.Items.Clear()
         Listviewbooks.Items.Clear()
         Listcourse.Items.Clear()
+        listtitle.Items.Clear()
+        booksname = ""
+        recordcount = 0
         Panel1.Visible = True
         Panel2.Visible = False
         statetype = 4
@@ -567,6 +579,9 @@ Public Class main
         Listbooks.Items.Clear()
         Listviewbooks.Items.Clear()
         Listcourse.Items.Clear()
+        listtitle.Items.Clear()
+        booksname = ""
+        recordcount = 0
         Panel1.Visible = True
         Panel2.Visible = False
         statetype = 4
@@ -632,8 +647,12 @@ Public Class main
                 MsgBox("服务器连接超时", MsgBoxStyle.OkOnly, "数据传输错误")
                 Exit Sub
             End Try
-            MyUpCommand.ExecuteNonQuery()
-            MyConn.Close()
+            Try
+                MyUpCommand.ExecuteNonQuery()
+            Finally
+                MyConn.Close()
+                MyUpCommand.Dispose()
+            End Try
             MsgBox("你教VIKI的她都学会了")
         End If
     End Sub
@@ -654,7 +673,7 @@ Public Class main
             Exit Sub
         End Try
         VIKImain.pb2.Value = 0
-        VIKImain.pb2.Maximum = tempdataset.Tables(booksname).Rows.Count - 1
+        VIKImain.pb2.Maximum = Math.Max(0, tempdataset.Tables(booksname).Rows.Count - 1)
         For i = 0 To tempdataset.Tables(booksname).Rows.Count - 1
             listtitle.Items.Add(tempdataset.Tables(booksname).Rows(i).Item("title"))
             VIKImain.pb2.Value = i

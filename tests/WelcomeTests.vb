@@ -50,8 +50,6 @@ Public Class WelcomeTests
                  Dim second As Color = Tint(welcome.BackgroundImage)
                  Assert.True(second.R > first.R)
                  Say("switch background")
-                 Assert.Equal(second, Tint(welcome.BackgroundImage))
-                 Say("switch background")
                  Assert.Equal(first, Tint(welcome.BackgroundImage))
              End Sub)
     End Sub
@@ -67,7 +65,7 @@ Public Class WelcomeTests
                            Say("switch skins")
                            Assert.True(Tint(Forms.main.BackgroundImage).R > skin.R)
                            Forms.main.colordiag.Color = Color.Red
-                           Assert.NotNull(Answer(Sub() Say("modify forecolor")))
+                           Assert.NotNull(Answer(Sub() Say("modify forecolor"), Sub(dialog) dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()))
                            Assert.Equal(Color.Red, Forms.main.Labfinal.ForeColor)
                            Assert.Equal(Color.Red, Forms.main.Panel1.ForeColor)
                        End Sub)

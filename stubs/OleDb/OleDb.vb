@@ -52,6 +52,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbCommand
+        Inherits System.ComponentModel.Component
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
         Public ReadOnly Property Parameters As New OleDbParameterCollection
