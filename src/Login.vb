@@ -28,70 +28,70 @@ Public Class Login
     Private Sub Login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         Me.BackgroundImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath + "/image/back2.png")
-        Dim serverip_conn As String = My.Application.Info.DirectoryPath + "\server.dat"
-        FileOpen(1, serverip_conn, OpenMode.Input)
-        Dim usernameindi As String
+        Dim serverfile As String = My.Application.Info.DirectoryPath + "\server.dat"
+        FileOpen(1, serverfile, OpenMode.Input)
+        Dim serverline As String
         While Not EOF(1)
-            usernameindi = LineInput(1)
-            Me.serverip.Items.Add(usernameindi)
+            serverline = LineInput(1)
+            Me.serverip.Items.Add(serverline)
         End While
         FileClose(1)
         Me.serverip.SelectedIndex = 0
 
-        Dim fil_other As String = My.Application.Info.DirectoryPath + "\data.dat"
-        Dim my_file_other() As Byte = System.IO.File.ReadAllBytes(fil_other)
-        Dim xor_2 As Byte = 0
+        Dim datafile As String = My.Application.Info.DirectoryPath + "\data.dat"
+        Dim databytes() As Byte = System.IO.File.ReadAllBytes(datafile)
+        Dim checksum As Byte = 0
 
-        For i = 0 To my_file_other.Length - 2
+        For i = 0 To databytes.Length - 2
 
-            xor_2 = xor_2 Xor my_file_other(i)
+            checksum = checksum Xor databytes(i)
         Next
-        If xor_2 <> my_file_other(my_file_other.Length - 1) Then
+        If checksum <> databytes(databytes.Length - 1) Then
 
             Exit Sub
 
         End If
 
-        Dim bytelist_obj As New List(Of Byte)
+        Dim bytelist As New List(Of Byte)
 
 
-        For i = 0 To my_file_other.Length - 2
+        For i = 0 To databytes.Length - 2
 
             If i Mod 2 = 0 Then
-                my_file_other(i) = my_file_other(i) Xor 161
+                databytes(i) = databytes(i) Xor 161
             Else
                 If i Mod 3 = 0 Then
-                    my_file_other(i) = my_file_other(i) Xor 130
+                    databytes(i) = databytes(i) Xor 130
                 Else
-                    my_file_other(i) = my_file_other(i) Xor 103
+                    databytes(i) = databytes(i) Xor 103
                 End If
 
             End If
 
-            bytelist_obj.Add(my_file_other(i))
+            bytelist.Add(databytes(i))
 
         Next
 
-        Dim unicodechar_iii As String = System.Text.Encoding.GetEncoding(936).GetString(bytelist_obj.ToArray())
+        Dim datastring As String = System.Text.Encoding.GetEncoding(936).GetString(bytelist.ToArray())
 
-        Dim dotcount_iii() As String = unicodechar_iii.Split(Chr(0))
+        Dim fields() As String = datastring.Split(Chr(0))
 
-        If Val(dotcount_iii(2)) <> 1 Then
+        If Val(fields(2)) <> 1 Then
 
             Me.UsernameTextBox.Text = ""
             Me.PasswordTextBox.Text = ""
 
         Else
-            Me.chremberit.CheckState = Val(dotcount_iii(2))
-            Me.UsernameTextBox.Text = dotcount_iii(0)
-            Me.PasswordTextBox.Text = dotcount_iii(1)
+            Me.chremberit.CheckState = Val(fields(2))
+            Me.UsernameTextBox.Text = fields(0)
+            Me.PasswordTextBox.Text = fields(1)
 
 
-            If Val(dotcount_iii(3)) <> 1 Then
+            If Val(fields(3)) <> 1 Then
                 Exit Sub
             End If
 
-            Me.chautologn.CheckState = Val(dotcount_iii(3))
+            Me.chautologn.CheckState = Val(fields(3))
 
         End If
 
@@ -117,37 +117,37 @@ Public Class Login
         Dim namestr As String = UsernameTextBox.Text.Trim
         Dim pwdstr As String = PasswordTextBox.Text.Trim
         Dim autologstr As String = chautologn.CheckState
-        Dim noautologstr As String = chremberit.CheckState
+        Dim rememberstr As String = chremberit.CheckState
 
-        Dim unicodechar As String = namestr & Chr(0) & pwdstr & Chr(0) & noautologstr & Chr(0) & autologstr
+        Dim datastring As String = namestr & Chr(0) & pwdstr & Chr(0) & rememberstr & Chr(0) & autologstr
 
-        Dim intoutstr() As Byte = System.Text.Encoding.GetEncoding(936).GetBytes(unicodechar)
+        Dim databytes() As Byte = System.Text.Encoding.GetEncoding(936).GetBytes(datastring)
         Dim bytelist As New List(Of Byte)
      
-        For i = 0 To intoutstr.Length - 1
+        For i = 0 To databytes.Length - 1
 
             If i Mod 2 = 0 Then
-                intoutstr(i) = intoutstr(i) Xor 161
+                databytes(i) = databytes(i) Xor 161
             Else
                 If i Mod 3 = 0 Then
-                    intoutstr(i) = intoutstr(i) Xor 130
+                    databytes(i) = databytes(i) Xor 130
                 Else
-                    intoutstr(i) = intoutstr(i) Xor 103
+                    databytes(i) = databytes(i) Xor 103
                 End If
 
             End If
-            bytelist.Add(intoutstr(i))
+            bytelist.Add(databytes(i))
 
         Next
 
-        Dim xor_1 As Byte = 0
+        Dim checksum As Byte = 0
         For Each i As Byte In bytelist
 
-            xor_1 = xor_1 Xor i
+            checksum = checksum Xor i
 
         Next
 
-        bytelist.Add(xor_1)
+        bytelist.Add(checksum)
 
         System.IO.File.WriteAllBytes(My.Application.Info.DirectoryPath + "\data.dat", bytelist.ToArray)
 
