@@ -35,7 +35,7 @@ Public Class IPrincipal
         passwords = nettest.getMD5Hash(Trim(My.Forms.Login.PasswordTextBox.Text))
         If usernames = "" Or Trim(My.Forms.Login.PasswordTextBox.Text) = "" Then
             MsgBox("请输入卡号和密码", vbInformation, "viki")
-            My.Forms.Login.Panel1.Visible = True : My.Forms.Login.Panel2.Visible = False
+            My.Forms.Login.Panel1.Visible = True : My.Forms.Login.Labconnecting.Visible = False
 
             Exit Sub
         End If
@@ -54,7 +54,7 @@ Public Class IPrincipal
         datacount = Int(MyDataset.Tables("cards").Rows.Count)
         If datacount <= 0 Then
 
-            My.Forms.Login.Text = "没有相关的卡号" : My.Forms.Login.Panel1.Visible = True : My.Forms.Login.Panel2.Visible = False
+            My.Forms.Login.Text = "没有相关的卡号" : My.Forms.Login.Panel1.Visible = True : My.Forms.Login.Labconnecting.Visible = False
 
         Else
             If MyDataset.Tables("cards").Rows(0).Item("cardID") = usernames And MyDataset.Tables("cards").Rows(0).Item("cardpass") = passwords Then

@@ -23,7 +23,7 @@ Partial Class Login
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Login))
-        Me.Panel2 = New System.Windows.Forms.Label
+        Me.Labconnecting = New System.Windows.Forms.Label
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.chautologn = New System.Windows.Forms.CheckBox
         Me.UsernameLabel = New System.Windows.Forms.Label
@@ -46,17 +46,17 @@ Partial Class Login
         Me.panserver.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Panel2
+        'Labconnecting
         '
-        Me.Panel2.AutoSize = True
-        Me.Panel2.BackColor = System.Drawing.Color.Transparent
-        Me.Panel2.ForeColor = System.Drawing.Color.White
-        Me.Panel2.Location = New System.Drawing.Point(59, 257)
-        Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(167, 12)
-        Me.Panel2.TabIndex = 14
-        Me.Panel2.Text = "正在登陆服务器请稍等......."
-        Me.Panel2.Visible = False
+        Me.Labconnecting.AutoSize = True
+        Me.Labconnecting.BackColor = System.Drawing.Color.Transparent
+        Me.Labconnecting.ForeColor = System.Drawing.Color.White
+        Me.Labconnecting.Location = New System.Drawing.Point(59, 257)
+        Me.Labconnecting.Name = "Labconnecting"
+        Me.Labconnecting.Size = New System.Drawing.Size(167, 12)
+        Me.Labconnecting.TabIndex = 14
+        Me.Labconnecting.Text = "正在登陆服务器请稍等......."
+        Me.Labconnecting.Visible = False
         '
         'Panel1
         '
@@ -290,7 +290,7 @@ Partial Class Login
         Me.Controls.Add(Me.LinkLabel2)
         Me.Controls.Add(Me.LinkLabel1)
         Me.Controls.Add(Me.reguser)
-        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Labconnecting)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.panserver)
         Me.DoubleBuffered = True
@@ -310,7 +310,7 @@ Partial Class Login
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents Panel2 As System.Windows.Forms.Label
+    Friend WithEvents Labconnecting As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents chautologn As System.Windows.Forms.CheckBox
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel

@@ -5,7 +5,7 @@ Public Class Login
 
     Sub logon()
         Me.Panel1.Visible = False
-        Me.Panel2.Visible = True
+        Me.Labconnecting.Visible = True
 
         If Me.LinkLabel1.Text = "返回" Then
             Me.panserver.Visible = False

@@ -301,7 +301,7 @@ Public Class VIKImain
         Me.Close()
         Login.Text = "已退出"
         Login.Panel1.Visible = True
-        Login.Panel2.Visible = False
+        Login.Labconnecting.Visible = False
         Login.Show()
     End Sub
     ''' <summary>
