@@ -16,18 +16,18 @@ Public Class main
     Public Sub queryconversations()
         On Error Resume Next
         Application.DoEvents()
-        Dim ltitleestr As String
+        Dim phrasestr As String
         Dim ltitlestr As String
         Dim MyDataRow As DataRow()
 
         ' Single quotes are doubled so an apostrophe in the phrase or title does not end the
         ' filter's string literal.
-        ltitleestr = Replace(Trim(VIKImain.L1.Text), "'", "''")
+        phrasestr = Replace(Trim(VIKImain.L1.Text), "'", "''")
         ltitlestr = Replace(Trim(Me.Text), "'", "''")
         ' Finds the first row of the current lesson whose human text contains the recognized
         ' phrase as a substring. Only row 0 is used. If nothing matches, indexing it fails, and On
         ' Error Resume Next skips each statement that uses it.
-        MyDataRow = MyspeechDataSet.Tables(booksname).Select("title='" & ltitlestr & "' And human like'%" & ltitleestr & "%'")
+        MyDataRow = MyspeechDataSet.Tables(booksname).Select("title='" & ltitlestr & "' And human like'%" & phrasestr & "%'")
         ' A null column is replaced by "-" in the cached DataSet row, so this row reads "-" from
         ' now on and the Speak call below says "-".
         If IsDBNull(MyDataRow(0).Item("human")) Or IsDBNull(MyDataRow(0).Item("viki")) Then
@@ -44,10 +44,10 @@ Public Class main
     Public Sub dialogsquery()
         On Error Resume Next
         Application.DoEvents()
-        Dim ltitleestr As String
+        Dim phrasestr As String
         Dim MyDataRow As DataRow()
-        ltitleestr = Replace(Trim(VIKImain.L1.Text), "'", "''")
-        MyDataRow = mydialogsdataset.Tables("speech").Select("human like'%" & ltitleestr & "%'")
+        phrasestr = Replace(Trim(VIKImain.L1.Text), "'", "''")
+        MyDataRow = mydialogsdataset.Tables("speech").Select("human like'%" & phrasestr & "%'")
         If IsDBNull(MyDataRow(0).Item("human")) Or IsDBNull(MyDataRow(0).Item("viki")) Then
             MyDataRow(0).Item("human") = "-"
             MyDataRow(0).Item("viki") = "-"
@@ -61,7 +61,7 @@ Public Class main
     Private Sub MyConn_StateChange(ByVal sender As Object, ByVal e As System.Data.StateChangeEventArgs) Handles MyConn.StateChange
     End Sub
     'when click the listcouse
-    Private Sub Listcourse_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Listcourse.SelectedIndexChanged
+    Private Sub Listcourse_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Listcourse.SelectedIndexChanged
         TextBox1.Text = ""
         TextBox2.Text = ""
         textuserview.Text = ""
@@ -372,28 +372,26 @@ Public Class main
 
     ''' <summary>
     ''' Marks which words of the expected sentence appear in the spoken text. Words are split on
-    ''' single spaces, and each word found anywhere in str2 is kept as is. Any other word is wrapped
+    ''' single spaces, and each word found anywhere in spoken is kept as is. Any other word is wrapped
     ''' in 【】. Example: results("i like tea", "i like coffee") gives " i like 【tea】", with a leading
     ''' space.
     ''' </summary>
-    Function results(ByVal str_Renamed As String, ByVal str2 As String) As String
+    Function results(ByVal sentence As String, ByVal spoken As String) As String
         Dim j As Int16
-        Dim leftSet As String = ""
-        Dim Enright As String
-        Dim strs As String() = Split(str_Renamed, " ")
+        Dim marked As String = ""
+        Dim strs As String() = Split(sentence, " ")
         For j = 0 To UBound(strs)
 
             ' InStr matches substrings, so "a" counts as found inside "apple". An empty token from
             ' a double space returns 1 and is kept.
-            If InStr(str2, Replace(strs(j), " ", "")) Then
-                Enright = strs(j)
-                leftSet = leftSet & " " & Enright
+            If InStr(spoken, Replace(strs(j), " ", "")) Then
+                marked = marked & " " & strs(j)
             Else
-                leftSet = leftSet & " 【" & strs(j) & "】"
+                marked = marked & " 【" & strs(j) & "】"
             End If
         Next
         strs = Nothing
-        results = leftSet
+        results = marked
 
     End Function
     Public Sub sayitagain()
