@@ -7,7 +7,7 @@ Imports Microsoft.VisualBasic
 Public Class VIKImain
     Public WithEvents RC As SpInProcRecoContext
     Public Grammar As ISpeechRecoGrammar
-    Dim grammar2 As ISpeechRecoGrammar
+    Dim commandGrammar As ISpeechRecoGrammar
     Public RecoResult As ISpeechRecoResult
     Dim Index As Short
     Dim skinIndex As Short
@@ -20,8 +20,6 @@ Public Class VIKImain
         End If
 
         Dim token As ISpeechObjectToken
-        Dim firstitem As Boolean
-        firstitem = False
         RC = New SpInProcRecoContext
         For Each token In RC.Recognizer.GetRecognizers()
             SREngines.Items.Add(token.GetDescription())
@@ -30,7 +28,6 @@ Public Class VIKImain
         ' menu grammar. With no installed recognizer the list is empty and index 0 is out of
         ' range.
         SREngines.SelectedIndex = 0
-        firstitem = True
 
         swfmenu.LoadMovie(0, My.Application.Info.DirectoryPath + "\menu\menu.swf") '播入swf文件（主菜单）
 
@@ -38,8 +35,8 @@ Public Class VIKImain
         username.Text = "用户名:" + userinfor.musername.Trim
         experience.Text = "经验值:" + userinfor.mexperience.ToString()
         logntimes.Text = "登陆次数:" + userinfor.logntimes.ToString()
-        ' mgrade is compared as text against numbers. Values outside 1 to 4 leave the label empty.
-        Select Case userinfor.mgrade.ToString
+        ' Values outside 1 to 4 leave the label empty.
+        Select Case userinfor.mgrade
             Case 1
                 usergread.Text = "免费版"
             Case 2
@@ -118,8 +115,8 @@ Public Class VIKImain
 
         Dim grammarRule As ISpeechGrammarRule
         Dim grammarRuleState As ISpeechGrammarRuleState
-        grammar2 = RC.CreateGrammar()  '如果没有这个语句创建的语法规则不起作用
-        Dim grammarRules As ISpeechGrammarRules = grammar2.Rules
+        commandGrammar = RC.CreateGrammar()  '如果没有这个语句创建的语法规则不起作用
+        Dim grammarRules As ISpeechGrammarRules = commandGrammar.Rules
         ' Rule 1, top-level, so it can be activated by name.
         grammarRule = grammarRules.Add("greeting", SpeechRuleAttributes.SRATopLevel, 1)
         'create a new grammar rule
@@ -137,12 +134,12 @@ Public Class VIKImain
         grammarRuleState.AddWordTransition(Nothing, "viki let's begin", " ", SpeechGrammarWordType.SGLexical, "", 0, "", 1)
 
         ' CommitAndSave compiles the rules into C and puts any compile error text into strXML. A
-        ' fresh grammar then loads C, so the first grammar2 only serves to build the rule.
-        C = grammar2.Rules.CommitAndSave(strXML)
-        grammar2 = RC.CreateGrammar()
-        grammar2.CmdLoadFromMemory(C, SpeechLoadOption.SLOStatic)  '每次创建都必须有这条语句
+        ' fresh grammar then loads C, so the first commandGrammar only serves to build the rule.
+        C = commandGrammar.Rules.CommitAndSave(strXML)
+        commandGrammar = RC.CreateGrammar()
+        commandGrammar.CmdLoadFromMemory(C, SpeechLoadOption.SLOStatic)  '每次创建都必须有这条语句
         ' The name must match the rule added above, or no phrase becomes active.
-        grammar2.CmdSetRuleState("greeting", SpeechRuleState.SGDSActive)
+        commandGrammar.CmdSetRuleState("greeting", SpeechRuleState.SGDSActive)
         '激活这一个语法规则
 
         'Update the state
@@ -338,8 +335,8 @@ Public Class VIKImain
 
         Dim grammarRule As ISpeechGrammarRule
         Dim grammarRuleState As ISpeechGrammarRuleState
-        grammar2 = RC.CreateGrammar()  '如果没有这个语句创建的语法规则不起作用
-        Dim grammarRules As ISpeechGrammarRules = grammar2.Rules
+        commandGrammar = RC.CreateGrammar()  '如果没有这个语句创建的语法规则不起作用
+        Dim grammarRules As ISpeechGrammarRules = commandGrammar.Rules
         grammarRule = grammarRules.Add("greeting", SpeechRuleAttributes.SRATopLevel, 1)
         'create a new grammar rule
         grammarRuleState = grammarRule.InitialState
@@ -382,12 +379,12 @@ Public Class VIKImain
             pb2.Value = intCount
         Next
 
-        C = grammar2.Rules.CommitAndSave(strXML)
-        grammar2 = RC.CreateGrammar()
+        C = commandGrammar.Rules.CommitAndSave(strXML)
+        commandGrammar = RC.CreateGrammar()
         ' Loaded dynamic, unlike mainmenu's static load, so the rules may still be changed after
         ' loading.
-        grammar2.CmdLoadFromMemory(C, SpeechLoadOption.SLODynamic)  '每次创建都必须有这条语句
-        grammar2.CmdSetRuleState("greeting", SpeechRuleState.SGDSActive)
+        commandGrammar.CmdLoadFromMemory(C, SpeechLoadOption.SLODynamic)  '每次创建都必须有这条语句
+        commandGrammar.CmdSetRuleState("greeting", SpeechRuleState.SGDSActive)
         '激活这一个语法规则
         RC.State = SpeechRecoContextState.SRCS_Enabled  '更新状态
     End Sub
@@ -420,8 +417,8 @@ Public Class VIKImain
 
         Dim grammarRule As ISpeechGrammarRule
         Dim grammarRuleState As ISpeechGrammarRuleState
-        grammar2 = RC.CreateGrammar()  '如果没有这个语句创建的语法规则不起作用
-        Dim grammarRules As ISpeechGrammarRules = grammar2.Rules
+        commandGrammar = RC.CreateGrammar()  '如果没有这个语句创建的语法规则不起作用
+        Dim grammarRules As ISpeechGrammarRules = commandGrammar.Rules
         grammarRule = grammarRules.Add("greeting", SpeechRuleAttributes.SRATopLevel, 1)
         'create a new grammar rule
         grammarRuleState = grammarRule.InitialState
@@ -468,10 +465,10 @@ Public Class VIKImain
         Next
 
 
-        C = grammar2.Rules.CommitAndSave(strXML)
-        grammar2 = RC.CreateGrammar()
-        grammar2.CmdLoadFromMemory(C, SpeechLoadOption.SLODynamic)  '每次创建都必须有这条语句
-        grammar2.CmdSetRuleState("greeting", SpeechRuleState.SGDSActive)
+        C = commandGrammar.Rules.CommitAndSave(strXML)
+        commandGrammar = RC.CreateGrammar()
+        commandGrammar.CmdLoadFromMemory(C, SpeechLoadOption.SLODynamic)  '每次创建都必须有这条语句
+        commandGrammar.CmdSetRuleState("greeting", SpeechRuleState.SGDSActive)
         '激活这一个语法规则
         RC.State = SpeechRecoContextState.SRCS_Enabled  '更新状态
     End Sub
