@@ -29,11 +29,11 @@ Public Class IPrincipal
     Private Sub lognin()
         My.Application.DoEvents()
 
-        Dim usernames As String
-        Dim passwords As String
-        usernames = Trim(My.Forms.Login.UsernameTextBox.Text)
-        passwords = nettest.getMD5Hash(Trim(My.Forms.Login.PasswordTextBox.Text))
-        If usernames = "" Or Trim(My.Forms.Login.PasswordTextBox.Text) = "" Then
+        Dim username As String
+        Dim passwordhash As String
+        username = Trim(My.Forms.Login.UsernameTextBox.Text)
+        passwordhash = nettest.getMD5Hash(Trim(My.Forms.Login.PasswordTextBox.Text))
+        If username = "" Or Trim(My.Forms.Login.PasswordTextBox.Text) = "" Then
             MsgBox("请输入卡号和密码", vbInformation, "viki")
             My.Forms.Login.Panel1.Visible = True : My.Forms.Login.Labconnecting.Visible = False
 
@@ -41,8 +41,8 @@ Public Class IPrincipal
         End If
         Try
             MyDataAdapter = New OleDbDataAdapter("select * from cards where cardID=? AND cardpass=?", MyConn)
-            MyDataAdapter.SelectCommand.Parameters.AddWithValue("@cardID", usernames)
-            MyDataAdapter.SelectCommand.Parameters.AddWithValue("@cardpass", If(passwords, ""))
+            MyDataAdapter.SelectCommand.Parameters.AddWithValue("@cardID", username)
+            MyDataAdapter.SelectCommand.Parameters.AddWithValue("@cardpass", If(passwordhash, ""))
             MyDataAdapter.Fill(MyDataset, "cards")
 
         Catch ex As Exception
@@ -51,13 +51,13 @@ Public Class IPrincipal
         End Try
         
         Dim datacount As Integer
-        datacount = Int(MyDataset.Tables("cards").Rows.Count)
+        datacount = MyDataset.Tables("cards").Rows.Count
         If datacount <= 0 Then
 
             My.Forms.Login.Text = "没有相关的卡号" : My.Forms.Login.Panel1.Visible = True : My.Forms.Login.Labconnecting.Visible = False
 
         Else
-            If MyDataset.Tables("cards").Rows(0).Item("cardID") = usernames And MyDataset.Tables("cards").Rows(0).Item("cardpass") = passwords Then
+            If MyDataset.Tables("cards").Rows(0).Item("cardID") = username And MyDataset.Tables("cards").Rows(0).Item("cardpass") = passwordhash Then
 
                 If IsDBNull(MyDataset.Tables("cards").Rows(0).Item("cardID")) = True Then
                 Else : nettest.userinfor.mcardID = CStr(MyDataset.Tables("cards").Rows(0).Item("cardID"))
